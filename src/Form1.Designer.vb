@@ -285,7 +285,7 @@ Partial Class Form1
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(27, 12)
         Me.Label10.TabIndex = 0
-        Me.Label10.Text = "AD0"
+        Me.Label10.Text = "AD3"
         '
         'Label8
         '
@@ -294,7 +294,7 @@ Partial Class Form1
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(27, 12)
         Me.Label8.TabIndex = 0
-        Me.Label8.Text = "AD0"
+        Me.Label8.Text = "AD2"
         '
         'Label6
         '
@@ -303,7 +303,7 @@ Partial Class Form1
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(27, 12)
         Me.Label6.TabIndex = 0
-        Me.Label6.Text = "AD0"
+        Me.Label6.Text = "AD1"
         '
         'Label3
         '

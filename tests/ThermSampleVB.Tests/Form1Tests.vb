@@ -66,6 +66,7 @@ Public Class Form1Tests
     Public Sub Start_OpensForm1Disconnected()
         Dim shown As ThermSampleVB.Form1 = Nothing
         Dim shownStates As Boolean() = Nothing
+        Dim labels As String() = Nothing
         Dim closer As New Timer With {.Interval = 200}
         AddHandler closer.Tick,
             Sub()
@@ -74,6 +75,7 @@ Public Class Form1Tests
                     If shown IsNot Nothing Then
                         closer.Stop()
                         shownStates = States(shown)
+                        labels = {shown.Label3.Text, shown.Label6.Text, shown.Label8.Text, shown.Label10.Text}
                         shown.Close()
                         Exit For
                     End If
@@ -84,6 +86,7 @@ Public Class Form1Tests
         closer.Dispose()
         Assert.Equal("ThermSample", shown.Text)
         Assert.Equal(Disconnected, shownStates)
+        Assert.Equal({"AD0", "AD1", "AD2", "AD3"}, labels)
     End Sub
 
     <Fact>
