@@ -119,9 +119,9 @@ Public Class Form1
             dResist = (dAn * 10000) / (5 - dAn)
             Dim dTherm As Double
             dTherm = SMTC_ThermFromResist(dResist)
-            ' CUInt rounds. A result that rounds to UInteger.MaxValue is shown as "Err". A value
-            ' outside the UInteger range makes CUInt throw, and the Catch then disconnects.
-            nVal = CUInt(dTherm)
+            ' CUInt rounds. A result that rounds to UInteger.MaxValue is shown as "Err". A reading
+            ' below zero is a valid temperature, so it is raised to 0 before CUInt, which would throw.
+            nVal = CUInt(Math.Max(dTherm, 0))
             If nVal = UInteger.MaxValue Then
                 textTherm0.Text = "Err"
             Else
@@ -134,7 +134,7 @@ Public Class Form1
             dAn = TWXA_An16ToVolt(AD, 0)
             dResist = (dAn * 10000) / (5 - dAn)
             dTherm = SMTC_ThermFromResist(dResist)
-            nVal = CUInt(dTherm)
+            nVal = CUInt(Math.Max(dTherm, 0))
             If nVal = UInteger.MaxValue Then
                 textTherm1.Text = "Err"
             Else
@@ -147,7 +147,7 @@ Public Class Form1
             dAn = TWXA_An16ToVolt(AD, 0)
             dResist = (dAn * 10000) / (5 - dAn)
             dTherm = SMTC_ThermFromResist(dResist)
-            nVal = CUInt(dTherm)
+            nVal = CUInt(Math.Max(dTherm, 0))
             If nVal = UInteger.MaxValue Then
                 textTherm2.Text = "Err"
             Else
@@ -160,7 +160,7 @@ Public Class Form1
             dAn = TWXA_An16ToVolt(AD, 0)
             dResist = (dAn * 10000) / (5 - dAn)
             dTherm = SMTC_ThermFromResist(dResist)
-            nVal = CUInt(dTherm)
+            nVal = CUInt(Math.Max(dTherm, 0))
             If nVal = UInteger.MaxValue Then
                 textTherm3.Text = "Err"
             Else

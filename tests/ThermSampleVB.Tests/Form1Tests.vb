@@ -3,7 +3,7 @@
 Public Class Form1Tests
     Implements IDisposable
 
-    Private Const DeviceLine As String = "7 32768 16384 40000 24000"
+    Private Const DeviceLine As String = "7 32768 16384 40000 50000"
     Private ReadOnly m_Devices As String = Path.GetTempFileName()
     Private ReadOnly m_Dialogs As New List(Of String)
     Private WithEvents m_DialogCloser As New Timer With {.Interval = 50}
@@ -94,7 +94,7 @@ Public Class Form1Tests
         Dim f As ThermSampleVB.Form1 = ConnectedForm(DeviceLine)
         Assert.Empty(m_Dialogs)
         Assert.Equal(Connected, States(f))
-        Assert.Equal({"25.00", "56.43", "13.82", "39.90"}, {f.textTherm0.Text, f.textTherm1.Text, f.textTherm2.Text, f.textTherm3.Text})
+        Assert.Equal({"25.00", "56.43", "13.82", "-2.46"}, {f.textTherm0.Text, f.textTherm1.Text, f.textTherm2.Text, f.textTherm3.Text})
     End Sub
 
     <Fact>
