@@ -91,7 +91,7 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If m_hDev <> 0 Then
+        If m_hDev <> IntPtr.Zero Then
             Disconnect_Click(Nothing, Nothing)
         End If
     End Sub
@@ -181,7 +181,7 @@ Public Class Form1
 
     ' 接続状態に応じてコントロールの状態をEnable/Disable切り替え
     Private Sub UpdateControlEnable()
-        If m_hDev <> 0 Then
+        If m_hDev <> IntPtr.Zero Then
             ' 接続済 
             textNumber.Enabled = False
             Connect.Enabled = False
